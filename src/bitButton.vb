@@ -1,0 +1,62 @@
+Public Class bitButton
+    ''' <summary>
+    ''' A positive Value sets the bit and the negated Value clears it.
+    ''' </summary>
+    Public Delegate Sub SetFxn(ByVal Value As Integer)
+
+    Private setRegVal As SetFxn
+
+    Private command As String
+    Private bitValue As Integer
+    Private readProp As Boolean
+
+    Public ReadOnly Property Value As Integer
+        Get
+            Return bitValue
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' bitVal must be nonzero, because its sign is what tells setting from clearing.
+    ''' </summary>
+    Public Sub New(ByVal bitVal As Integer, ByVal setFunc As SetFxn)
+        ' This call is required by the designer.
+        InitializeComponent()
+        ' Add any initialization after the InitializeComponent() call.
+        chkboxBit.Size = New Size(113 + 26, 34 + 8)
+
+        bitValue = bitVal
+        setRegVal = setFunc
+
+    End Sub
+
+    Public Sub SetBitStatus(ByVal CheckStatus As Boolean)
+        chkboxBit.Checked = CheckStatus
+    End Sub
+
+    Public Sub ChangeBit(ByVal cmd As String, ByVal bitDesc As String, ByVal isReadOnly As Boolean)
+        chkboxBit.Text = cmd
+        readProp = isReadOnly
+        ToolTipBitDesc.SetToolTip(chkboxBit, bitDesc)
+
+        If (isReadOnly) Then
+            chkboxBit.BackColor = SystemColors.ScrollBar
+            chkboxBit.ForeColor = Color.Black
+        Else
+            chkboxBit.BackColor = SystemColors.Control
+            chkboxBit.ForeColor = SystemColors.ControlText
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' This handles Click, not CheckedChanged, so SetBitStatus never calls setRegVal.
+    ''' </summary>
+    Private Sub chkboxBit_CheckedChanged(sender As Object, e As EventArgs) Handles chkboxBit.Click
+        If (chkboxBit.Checked) Then
+            setRegVal.Invoke(bitValue)
+        Else
+            setRegVal.Invoke(-bitValue)
+        End If
+
+    End Sub
+End Class
