@@ -22,6 +22,13 @@ Public Class Device
     Private debugregValues As New Dictionary(Of Byte, Register)
     Private readFailed As Integer = 0
 
+    ''' <summary>
+    ''' Values of readStatus. VIO is the state after a failed batch read.
+    ''' </summary>
+    Public Enum ReadCtrl
+        VIO = 1
+    End Enum
+
 #Region "Read Write Methods"
 
     Public Sub New(ByVal slave As Byte)

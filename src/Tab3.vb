@@ -40,6 +40,13 @@ Public Class Tab3
         REGBIT1 = 15
         REGBIT0 = 16
     End Enum
+
+    ''' <summary>
+    ''' Device.readStatus as seen from this tab: 1 after a failed batch read.
+    ''' </summary>
+    Public Enum ReadError As Integer
+        DeviceDisconnected = 1
+    End Enum
 #End Region
 
 #Region " Constants "
