@@ -12,7 +12,14 @@ Public Class Device
     Private regInfo As RegisterInfoFactory = RegisterInfoFactory.Instance
     Private usbMod As USBModule = USBModule.Instance
     Private userinfo As UIFactory = UIFactory.Instance
-    Private dateNow As Date = Now
+    ''' <summary>
+    ''' The time of the transaction being logged, so each log row carries its own.
+    ''' </summary>
+    Private ReadOnly Property dateNow As Date
+        Get
+            Return Now
+        End Get
+    End Property
     ''' <summary>
     ''' These buffers are shared by every call on this instance.
     ''' </summary>

@@ -21,12 +21,13 @@ Public Class FormDeviceList
         ' The first entry is preselected, so the list must hold at least one device.
         cmbDevList.SelectedItem = listOfDevice(0)
 
-        Me.Show()
+        ' Shown as a dialog, so the caller reads SelectedDevice after the user has chosen.
+        Me.ShowDialog()
     End Sub
 
     Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
         Try
-            ' A nonzero result leaves the form open and SelectedDevice unchanged.
+            ' A nonzero result leaves SelectedDevice unchanged.
             If DLL.USB_Check(cmbDevList.Text) <> 0 Then
                 MessageBox.Show("Unable to Open Device, Please Check the Device", "ERROR MESSAGE", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -41,8 +42,8 @@ Public Class FormDeviceList
     End Sub
 
     Private Sub FormDeviceList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so the same instance and its SelectedDevice stay usable.
-        e.Cancel = True
+        ' A dialog is only hidden when it closes, so the same instance and its SelectedDevice stay
+        ' usable. Cancelling the close would leave the main window disabled under Mono.
         Hide()
     End Sub
 End Class

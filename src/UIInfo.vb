@@ -56,6 +56,7 @@ Public Class UIInfo
         Set(value As Integer)
             writeVal = value
             RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("WriteValue"))
+            RaiseEvent WriteValueChanged(Me, EventArgs.Empty)
         End Set
     End Property
 
@@ -69,6 +70,7 @@ Public Class UIInfo
             ' HexValue is raised before Value.
             HexValue = val
             RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("Value"))
+            RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Set
     End Property
 
@@ -82,6 +84,7 @@ Public Class UIInfo
             ' "A".
             hexVal = value
             RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("HexValue"))
+            RaiseEvent HexValueChanged(Me, EventArgs.Empty)
         End Set
     End Property
 
@@ -121,4 +124,11 @@ Public Class UIInfo
         regAddress = RegAddr
     End Sub
     Public Event PropertyChanged(sender As Object, e As System.ComponentModel.PropertyChangedEventArgs) Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+    ''' <summary>
+    ''' Raised beside PropertyChanged for bindings that follow a property's own Changed event, as
+    ''' Mono's do.
+    ''' </summary>
+    Public Event ValueChanged As EventHandler
+    Public Event HexValueChanged As EventHandler
+    Public Event WriteValueChanged As EventHandler
 End Class
