@@ -282,6 +282,8 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
         regAddr = userInfo.UserInfoValues(cmd).RegisterAddress
         ' For example an address of 62 is shown as "3Eh".
         lblRegAddr.Text = Hex(userInfo.UserInfoValues(cmd).RegisterAddress) & "h"
+        ' Every register can be read, including one shown after a "-" row disabled the button.
+        btnRead.Enabled = True
         If (readOnlyProp = True) Then
             ' Disable the button and the write text boxes.
             btnWrite.Enabled = False

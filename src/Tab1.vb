@@ -1410,7 +1410,7 @@ Public Class Tab1
                                                    "VFASTCHG_REG_SET2", _
                                                    "VFASTCHG_REG_SET3", _
                                                    "VBATOVP_SET"}
-        Dim idata1S() As Integer = New Integer() {1, _
+        Dim idata1S() As Integer = New Integer() {2048, _
                                                      2464, _
                                                      2752, _
                                                      1024, _
@@ -1506,11 +1506,10 @@ Public Class Tab1
 
             If result = DialogResult.OK Then                                'user confirms to change radio button choice in app
                 If radiobtn1S.Checked = True Then
-                    ' Here the thresholds go first and the full 1S set second, so VSYSVAL_THL_SET
-                    ' and VSYSVAL_THH_SET end at 2464 and 2752 from idata1S, not the 2560 and 2752
-                    ' written just before.
-                    DevClass.WriteBatch(cmdStr, intAddr1S, False, True)
+                    ' The full 1S set goes first and the thresholds after it, as for 2S to 4S, so
+                    ' VSYSVAL_THL_SET and VSYSVAL_THH_SET end at 2560 and 2752.
                     DevClass.WriteBatch(cmdStr1S, idata1S, False, True)
+                    DevClass.WriteBatch(cmdStr, intAddr1S, False, True)
                     userInfo.SelRadioIndex = 0
                 ElseIf radiobtn2S.Checked = True Then                       '2S
                     ' For 2S to 4S the full register set is written first and the two VSYSVAL

@@ -1001,7 +1001,8 @@ Partial Public Class Tab2
         Dim sysreg As String()          'vsysval registers, vsysreg, vfastchg register, vbat ovp register
         ' Each row follows sysreg column by column, so a column added to sysreg needs a value in
         ' all four rows. The multi-cell rows are the 1S voltages times the cell count (VFASTCHG
-        ' 4200, 8400, 12600, 16800), and ONE_CELL_MODE is 1 only in the 1S row.
+        ' 4200, 8400, 12600, 16800), and ONE_CELL_MODE (bit 11, 2048 in place) is set only in the
+        ' 1S row.
         Dim cellval1S As Integer()      'vsysval_th_l value, vsysval_th_h value, vsysreg, vfastchg, vbatovp value
         Dim cellval2S As Integer()
         Dim cellval3S As Integer()
@@ -1021,7 +1022,7 @@ Partial Public Class Tab2
                                "VRECHG_SET", "VSYSREG_SET", "VFASTCHG_REG_SET1", "VFASTCHG_REG_SET2", _
                                "VFASTCHG_REG_SET3", "VBATOVP_SET"}
         'Reg for Cell 1S
-        cellval1S = New Integer() {1, 2464, 2752, 1024, 4056, 4480, 4200, 4200, 4200, 4456}
+        cellval1S = New Integer() {2048, 2464, 2752, 1024, 4056, 4480, 4200, 4200, 4200, 4456}
         'Reg for Cell 2S
         cellval2S = New Integer() {0, 4928, 5504, 2048, 8112, 8960, 8400, 8400, 8400, 8912}
         'Reg for Cell 3S
@@ -1062,12 +1063,11 @@ Partial Public Class Tab2
                 If MessageBox.Show("Do you want to change the Battery Selection?", "Confirmation Message", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.OK Then
                     'Write to Device the equivalent value maps
                     If radiobtn1S.Checked Then
-                        ' For 1S the threshold pair is written first (2560, 2752) and the full
-                        ' table then rewrites VSYSVAL_THL_SET to 2464. For 2S, 3S and 4S the table
-                        ' goes first and the pair is written last, so the final thresholds are
-                        ' 4928 and 5504 for each of them, whatever the table held.
-                        DevClass.WriteBatch(sysreg2, cellreg1S, False, True)
+                        ' The table goes first and the pair is written last, so the final
+                        ' thresholds are 2560 and 2752 for 1S, and 4928 and 5504 for 2S, 3S and
+                        ' 4S, whatever the table held.
                         DevClass.WriteBatch(sysreg, cellval1S, False, True)
+                        DevClass.WriteBatch(sysreg2, cellreg1S, False, True)
                         userInfo.SelRadioIndex = 0
                         Exit Sub
                     ElseIf radiobtn2S.Checked Then

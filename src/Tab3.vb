@@ -555,6 +555,7 @@ Public Class Tab3
 
     Private Sub ExecuteMacro()
         Dim command As MacroValues
+        Dim readValue As Integer
 
         For Each kvp As KeyValuePair(Of String, RegisterBitRow) In regBitRow
             kvp.Value.btnWrite.Enabled = False
@@ -570,21 +571,22 @@ Public Class Tab3
                     ' Keeps the written value as the register's write value after a W step.
                     userInfo.UserInfoValues(command.regName).WriteValue = command.Value
                 Case "R"
-                    ' A failed read stops the remaining steps; the row buttons are still
-                    ' re-enabled below.
-                    If DevClass.ReadCmd(command.regName, 2) = -1 Then
+                    ' A failed read stops the remaining steps; the rows still get their buttons
+                    ' back below.
+                    readValue = DevClass.ReadCmd(command.regName, 2)
+                    If readValue = -1 Then
                         Exit For
                     End If
-                    regBitRow(command.regName).txtboxWriteDec.Text = CStr(userInfo.UserInfoValues(command.regName).Value)
+                    ' Keeps the read value as the register's read and write value after an R step.
+                    userInfo.UserInfoValues(command.regName).Value = readValue
+                    userInfo.UserInfoValues(command.regName).WriteValue = readValue
                 Case "WAIT"
                     System.Threading.Thread.Sleep(command.Value)
             End Select
         Next command
 
-        For Each kvp As KeyValuePair(Of String, RegisterBitRow) In regBitRow
-            kvp.Value.btnWrite.Enabled = True
-            kvp.Value.btnRead.Enabled = True
-        Next
+        ' Each row gets back the buttons that ChangeRegRow gives it.
+        SetBitInfo(vsScroll.Value)
     End Sub
 
     ''' <summary>

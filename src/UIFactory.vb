@@ -360,7 +360,7 @@ Public Class UIFactory
         ' These keys carry a "RESERVE_" prefix so they do not repeat the user-table names at the
         ' same addresses &H78 to &H7C.
         DebugUIInfoValues.Add("RESERVE_REG0", New UIInfo("Reserved Register 0 (for future use)", "RESERVE_REG0", &H78, 1, "", &H0, &HFFFF, 0, False))
-        DebugUIInfoValues.Add("RESERVE_REG1", New UIInfo("Reserved Register 1 (for future use)", "RESERVE_REG0", &H79, 1, "", &H0, &HFFFF, 0, False))
+        DebugUIInfoValues.Add("RESERVE_REG1", New UIInfo("Reserved Register 1 (for future use)", "RESERVE_REG1", &H79, 1, "", &H0, &HFFFF, 0, False))
         DebugUIInfoValues.Add("RESERVE_OTPREG0", New UIInfo("Input current limit degradation setting when anti-collapse occurs", "RESERVE_OTPREG0", &H7A, 1, "", &H0, &HFFFF, 0, False))
         DebugUIInfoValues.Add("RESERVE_OTPREG1", New UIInfo("Reserved OTP-loaded Register 1 (for future use)", "RESERVE_OTPREG1", &H7B, 1, "", &H0, &HFFFF, 0, False))
         DebugUIInfoValues.Add("RESERVE_SMBREG0", New UIInfo("Power save mode", "RESERVE_SMBREG0", &H7C, 1, "", &H0, &HFFFF, 0, False))

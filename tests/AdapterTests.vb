@@ -49,6 +49,7 @@ Public Class AdapterTests
         Try
             Using form As New Form1()
                 CloseLog(form)
+                Retire(form)
                 Dim chooser As New Timer With {.Interval = 200}
                 AddHandler chooser.Tick,
                     Sub()

@@ -4,6 +4,7 @@ Public Class StartTests
         TestEnv.Prepare()
         Using form As New Form1()
             CloseLog(form)
+            Retire(form)
             Dim pages = form.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray()
             Assert.Equal(New String() {"Battery Charging Profile", "Intermediate Registers", "Extended Command"}, pages)
 
@@ -22,6 +23,7 @@ Public Class StartTests
                 Environment.SetEnvironmentVariable(AdapterList, served)
                 Using form As New Form1()
                     CloseLog(form)
+                    Retire(form)
                     Dim status = Descendants(Of Label)(form).Single(Function(l) l.Text.StartsWith("BD99954 EVB"))
                     Assert.Equal(If(served = ",", "BD99954 EVB DISCONNECTED", "BD99954 EVB CONNECTED"), status.Text)
                 End Using

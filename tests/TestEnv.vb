@@ -24,9 +24,19 @@ Public Module TestEnv
         End Get
     End Property
 
+    ''' <summary>
+    ''' A private field of the program's class, or the property VB makes of a WithEvents field.
+    ''' </summary>
     Public Function Field(owner As Object, name As String) As Object
-        Return owner.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(owner)
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim prop = owner.GetType().GetProperty(name, flags)
+        If prop IsNot Nothing Then Return prop.GetValue(owner)
+        Return owner.GetType().GetField(name, flags).GetValue(owner)
     End Function
+
+    Public Sub Invoke(owner As Object, name As String)
+        owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(owner, Nothing)
+    End Sub
 
     ''' <summary>
     ''' Closes the form's transaction log, as closing the window does, so the next Device can open it.
@@ -34,6 +44,30 @@ Public Module TestEnv
     Public Sub CloseLog(form As Form1)
         DirectCast(Field(form, "DevClass"), Device).CloseLog()
     End Sub
+
+    ''' <summary>
+    ''' Stops the form's polling, which the program ends only with the process.
+    ''' </summary>
+    Public Sub Retire(form As Form1)
+        DirectCast(Field(form, "updateDevStatusTimer"), Timer).Stop()
+        DirectCast(Field(form, "cTab1"), Tab1).read_registersTimer.Stop()
+        DirectCast(Field(form, "cTab2"), Tab2).read_registersTimer.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' Answers OK to every message box that Mono opens until the returned timer is disposed.
+    ''' </summary>
+    Public Function AnswerMessageBoxes() As Timer
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick,
+            Sub()
+                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                    box.DialogResult = DialogResult.OK
+                Next
+            End Sub
+        answer.Start()
+        Return answer
+    End Function
 
     Public Function Descendants(Of T As Control)(parent As Control) As List(Of T)
         Dim found As New List(Of T)
