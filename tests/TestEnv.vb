@@ -34,6 +34,13 @@ Public Module TestEnv
         Return owner.GetType().GetField(name, flags).GetValue(owner)
     End Function
 
+    ''' <summary>
+    ''' Clicks a button of a window that the test does not show, where PerformClick does nothing.
+    ''' </summary>
+    Public Sub Click(button As Button)
+        GetType(Button).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
     Public Sub Invoke(owner As Object, name As String)
         owner.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(owner, Nothing)
     End Sub

@@ -1,0 +1,118 @@
+''' <summary>
+''' The Extended Command tab as Form1 joins it, and the Debug Command tab, created directly since
+''' the user edition hides it.
+''' </summary>
+Public Class ExtendedTabTests
+    Private ReadOnly userInfo As UIFactory = DirectCast(UIFactory.Instance, UIFactory)
+
+    Private Shared Function Rows(tab As Tab3) As List(Of RegisterBitRow)
+        Return Descendants(Of RegisterBitRow)(tab)
+    End Function
+
+    Private Shared Function Extended(form As Form1) As Tab3
+        CloseLog(form)
+        Retire(form)
+        Return DirectCast(Field(form, "cTab3"), Tab3)
+    End Function
+
+    <Fact>
+    Public Sub RowWritesAndReadsItsRegister()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Dim row = Rows(Extended(form)).Single(Function(r) r.RegCmd = "IBUS_LIM_SET")
+            row.txtboxWriteDec.Text = "4000"
+            Assert.Equal("FA0", row.txtboxWriteHex.Text)
+            Click(row.btnWrite)
+            userInfo.UserInfoValues("IBUS_LIM_SET").Value = 0
+            Click(row.btnRead)
+            Assert.Equal("4000", row.txtboxReadDec.Text)
+            Assert.Equal("FA0", row.txtboxReadHex.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WriteAllSendsWriteValuesAndReadAllMirrorsReadValues()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Dim tab3 = Extended(form)
+            Dim dev = DirectCast(Field(form, "DevClass"), Device)
+            userInfo.UserInfoValues("ICC_LIM_SET").WriteValue = 2048
+            Click(DirectCast(Field(tab3, "btnWriteAll"), Button))
+            Assert.Equal(2048, dev.ReadCmd("ICC_LIM_SET"))
+
+            dev.WriteCmd("IOTG_LIM_SET", 3200, False, True)
+            Click(DirectCast(Field(tab3, "btnReadAll"), Button))
+            Assert.Equal(3200, userInfo.UserInfoValues("IOTG_LIM_SET").Value)
+            Assert.Equal(3200, userInfo.UserInfoValues("IOTG_LIM_SET").WriteValue)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScrollingToTheEndAndBackKeepsReadOnRealRegisters()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Dim tab3 = Extended(form)
+            Dim scroll = DirectCast(Field(tab3, "vsScroll"), VScrollBar)
+            scroll.Value = scroll.Maximum - 9
+            Assert.Contains(Rows(tab3), Function(r) r.RegCmd = "-" AndAlso Not r.btnRead.Enabled)
+            scroll.Value = 0
+            Assert.All(Rows(tab3), Sub(r) Assert.True(r.btnRead.Enabled, r.RegCmd))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MacroRunsItsStepsAndLeavesRowsAsTheyWere()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Dim tab3 = Extended(form)
+            Dim dev = DirectCast(Field(form, "DevClass"), Device)
+            Dim scroll = DirectCast(Field(tab3, "vsScroll"), VScrollBar)
+            scroll.Value = scroll.Maximum - 9
+            dev.WriteCmd("REG1", 4660, False, True)
+            Dim macro = DirectCast(Field(tab3, "cmdList"), List(Of Tab3.MacroValues))
+            macro.Add(New Tab3.MacroValues With {.macroCmd = "W", .regName = "REG0", .Value = &H1F4})
+            macro.Add(New Tab3.MacroValues With {.macroCmd = "WAIT", .Value = 10})
+            macro.Add(New Tab3.MacroValues With {.macroCmd = "R", .regName = "REG1"})
+
+            Invoke(tab3, "ExecuteMacro")
+
+            Assert.Equal(500, dev.ReadCmd("REG0"))
+            Assert.Equal(4660, userInfo.UserInfoValues("REG1").Value)
+            Assert.Equal("4660", Rows(tab3).Single(Function(r) r.RegCmd = "REG1").txtboxWriteDec.Text)
+            ' The end of the list shows placeholder rows, its top read-only ones.
+            For Each top In {False, True}
+                If top Then
+                    scroll.Value = 0
+                    Invoke(tab3, "ExecuteMacro")
+                End If
+                For Each row In Rows(tab3)
+                    Dim isRegister = row.RegCmd <> "-"
+                    Assert.Equal(isRegister, row.btnRead.Enabled)
+                    Assert.Equal(isRegister AndAlso Not userInfo.UserInfoValues(row.RegCmd).ReadWriteProp, row.btnWrite.Enabled)
+                Next
+            Next
+            Assert.Contains(Rows(tab3), Function(r) Not r.btnWrite.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DebugTabReadsAndWritesEveryRegister()
+        TestEnv.Prepare()
+        Dim dev As New Device(9)
+        dev.CloseLog()
+        Dim tab4 As New Tab4(dev)
+        Dim rows = Descendants(Of DebugBitRow)(tab4)
+        Assert.Equal(128, rows.Count)
+        rows.Single(Function(r) r.RegCmd = "RESERVE_REG0").txtboxWriteDec.Text = "17"
+        rows.Single(Function(r) r.RegCmd = "RESERVE_REG1").txtboxWriteDec.Text = "4660"
+        Click(DirectCast(Field(tab4, "btnWriteAll"), Button))
+        Assert.Equal(17, dev.ReadDebugCmd("RESERVE_REG0"))
+        Assert.Equal(4660, dev.ReadDebugCmd("RESERVE_REG1"))
+
+        dev.WriteDebugCmd("RESERVE_OTPREG0", 5, False, True)
+        Click(DirectCast(Field(tab4, "btnReadAll"), Button))
+        Assert.Equal(5, userInfo.DebugUIInfoValues("RESERVE_OTPREG0").Value)
+        Assert.Equal("5", rows.Single(Function(r) r.RegCmd = "RESERVE_OTPREG0").txtboxWriteDec.Text)
+        tab4.Dispose()
+    End Sub
+End Class
