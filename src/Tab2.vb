@@ -278,6 +278,8 @@ Partial Public Class Tab2
         'radio buttons
         radiobtn1S.Text = "1S"
         radiobtn1S.AutoSize = True
+        ' Mono leaves an AutoSize radio button at its default size, so it takes its preferred one.
+        radiobtn1S.Size = radiobtn1S.PreferredSize
         grpSelector.Controls.Add(radiobtn1S)
         radiobtn1S.SetBounds(11, 15, radiobtn1S.Width, radiobtn1S.Height)
 
@@ -285,16 +287,19 @@ Partial Public Class Tab2
         ' 2S is the starting selection, matching SelRadioIndex = 1 set in setRdoBtnDefault.
         radiobtn2S.Checked = True
         radiobtn2S.AutoSize = True
+        radiobtn2S.Size = radiobtn2S.PreferredSize
         grpSelector.Controls.Add(radiobtn2S)
         radiobtn2S.SetBounds(radiobtn1S.Location.X + radiobtn1S.Width, 15, radiobtn2S.Width, radiobtn2S.Height)
 
         radiobtn3S.Text = "3S"
         radiobtn3S.AutoSize = True
+        radiobtn3S.Size = radiobtn3S.PreferredSize
         grpSelector.Controls.Add(radiobtn3S)
         radiobtn3S.SetBounds(radiobtn2S.Location.X + radiobtn2S.Width, 15, radiobtn3S.Width, radiobtn3S.Height)
 
         radiobtn4S.Text = "4S"
         radiobtn4S.AutoSize = True
+        radiobtn4S.Size = radiobtn4S.PreferredSize
         grpSelector.Controls.Add(radiobtn4S)
         radiobtn4S.SetBounds(radiobtn3S.Location.X + radiobtn3S.Width, 15, radiobtn4S.Width, radiobtn4S.Height)
 
