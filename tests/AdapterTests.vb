@@ -48,7 +48,6 @@ Public Class AdapterTests
         Environment.SetEnvironmentVariable(AdapterList, "EVB0,EVB1")
         Try
             Using form As New Form1()
-                CloseLog(form)
                 Retire(form)
                 Dim chooser As New Timer With {.Interval = 200}
                 AddHandler chooser.Tick,

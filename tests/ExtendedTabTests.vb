@@ -10,7 +10,6 @@ Public Class ExtendedTabTests
     End Function
 
     Private Shared Function Extended(form As Form1) As Tab3
-        CloseLog(form)
         Retire(form)
         Return DirectCast(Field(form, "cTab3"), Tab3)
     End Function

@@ -3,7 +3,6 @@ Public Class StartTests
     Public Sub MainWindowHoldsItsTabsAndExtendedRowsFollowBitRowInfo()
         TestEnv.Prepare()
         Using form As New Form1()
-            CloseLog(form)
             Retire(form)
             Dim pages = form.TabControl1.TabPages.Cast(Of TabPage).Select(Function(p) p.Text).ToArray()
             Assert.Equal(New String() {"Battery Charging Profile", "Intermediate Registers", "Extended Command"}, pages)
@@ -22,7 +21,6 @@ Public Class StartTests
             For Each served In {"EVB0", ","}
                 Environment.SetEnvironmentVariable(AdapterList, served)
                 Using form As New Form1()
-                    CloseLog(form)
                     Retire(form)
                     Dim status = Descendants(Of Label)(form).Single(Function(l) l.Text.StartsWith("BD99954 EVB"))
                     Assert.Equal(If(served = ",", "BD99954 EVB DISCONNECTED", "BD99954 EVB CONNECTED"), status.Text)

@@ -46,16 +46,10 @@ Public Module TestEnv
     End Sub
 
     ''' <summary>
-    ''' Closes the form's transaction log, as closing the window does, so the next Device can open it.
-    ''' </summary>
-    Public Sub CloseLog(form As Form1)
-        DirectCast(Field(form, "DevClass"), Device).CloseLog()
-    End Sub
-
-    ''' <summary>
-    ''' Stops the form's polling, which the program ends only with the process.
+    ''' Closes the form's log and stops its polling, which the program ends only with the process.
     ''' </summary>
     Public Sub Retire(form As Form1)
+        DirectCast(Field(form, "DevClass"), Device).CloseLog()
         DirectCast(Field(form, "updateDevStatusTimer"), Timer).Stop()
         DirectCast(Field(form, "cTab1"), Tab1).read_registersTimer.Stop()
         DirectCast(Field(form, "cTab2"), Tab2).read_registersTimer.Stop()

@@ -149,12 +149,16 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Next
             Dim xMin As Double, xMax As Double
             AxisX.Bounds(shown, Function(p) p.XValue, xMin, xMax)
+            ' Each Y axis is scaled once, from the series drawn against it.
+            Dim yLow(1) As Double, yHigh(1) As Double
+            For Each type In {AxisType.Primary, AxisType.Secondary}
+                Dim axis As Axis = If(type = AxisType.Secondary, AxisY2, AxisY)
+                axis.Bounds(shown.FindAll(Function(o) o.YAxisType = type), Function(p) p.YValues(0), yLow(type), yHigh(type))
+            Next
             Dim clip As Region = g.Clip
             g.SetClip(plot)
             For Each s As Series In shown
-                Dim axis As Axis = If(s.YAxisType = AxisType.Secondary, AxisY2, AxisY)
-                Dim yMin As Double, yMax As Double
-                axis.Bounds(shown.FindAll(Function(o) o.YAxisType = s.YAxisType), Function(p) p.YValues(0), yMin, yMax)
+                Dim yMin As Double = yLow(s.YAxisType), yMax As Double = yHigh(s.YAxisType)
                 Dim pts(s.Points.Count - 1) As PointF
                 For i As Integer = 0 To s.Points.Count - 1
                     pts(i) = New PointF(CSng(plot.Left + (s.Points(i).XValue - xMin) / (xMax - xMin) * plot.Width),
