@@ -86,16 +86,11 @@ Public Class ProfileTabTests
             Dim tab1 = DirectCast(Field(form, "cTab1"), Tab1)
             userInfo.UserInfoValues("VBAT_AVE_VAL").Value = 3700
             userInfo.UserInfoValues("VSYS_AVE_VAL").Value = 3700
-            userInfo.SelRadioIndex = 1
-            Try
-                tab1.radiobtn1S.PerformClick()
-                Assert.Equal(0, userInfo.SelRadioIndex)
-                Assert.Equal(2048, dev.ReadCmd("ONE_CELL_MODE"))
-                Assert.Equal(2560, dev.ReadCmd("VSYSVAL_THL_SET"))
-                Assert.Equal(2752, dev.ReadCmd("VSYSVAL_THH_SET"))
-            Finally
-                userInfo.SelRadioIndex = 1
-            End Try
+            tab1.radiobtn1S.PerformClick()
+            Assert.Equal(0, userInfo.SelRadioIndex)
+            Assert.Equal(2048, dev.ReadCmd("ONE_CELL_MODE"))
+            Assert.Equal(2560, dev.ReadCmd("VSYSVAL_THL_SET"))
+            Assert.Equal(2752, dev.ReadCmd("VSYSVAL_THH_SET"))
         End Using
     End Sub
 

@@ -13,6 +13,13 @@ Public Module TestEnv
         IO.Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
         Environment.SetEnvironmentVariable(AdapterList, Nothing)
         DirectCast(USBModule.Instance, USBModule).DeviceDesc = "EVB0"
+        ' The shared register values and cell selection as the program starts with them.
+        Dim userInfo = DirectCast(UIFactory.Instance, UIFactory)
+        userInfo.SelRadioIndex = 1
+        For Each info In userInfo.UserInfoValues.Values
+            info.Value = 0
+            info.WriteValue = 0
+        Next
     End Sub
 
     ''' <summary>
