@@ -354,8 +354,12 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
         Dim readHexBinding As Binding = txtboxReadHex.DataBindings("text")
         Dim writeDecBinding As Binding = txtboxWriteDec.DataBindings("text")
         ' All three removals share one Try, so a failure on one of them skips the removals after
-        ' it.
+        ' it. A removed binding still follows its source under Mono unless it is told not to.
         Try
+            For Each oldBinding In {readDecBinding, readHexBinding, writeDecBinding}
+                oldBinding.ControlUpdateMode = ControlUpdateMode.Never
+                oldBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never
+            Next
             txtboxReadDec.DataBindings.Remove(readDecBinding)
             txtboxReadHex.DataBindings.Remove(readHexBinding)
             txtboxWriteDec.DataBindings.Remove(writeDecBinding)

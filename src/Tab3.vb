@@ -850,8 +850,9 @@ Public Class Tab3
     Private Sub panelRegCtrl_MouseWheel(sender As Object, e As MouseEventArgs) Handles panelRegCtrl.MouseWheel
 
         ' WinForms raises MouseWheel with HandledMouseEventArgs; setting Handled to True keeps the
-        ' wheel from reaching the parent.
-        Dim ce = DirectCast(e, System.Windows.Forms.HandledMouseEventArgs)
+        ' wheel from reaching the parent. Mono raises it with plain MouseEventArgs, which carry no
+        ' Handled.
+        Dim ce = If(TryCast(e, HandledMouseEventArgs), New HandledMouseEventArgs(e.Button, e.Clicks, e.X, e.Y, e.Delta))
         ce.Handled = False
 
         If e.Delta > 0 Then

@@ -46,6 +46,17 @@ Public Class bitButton
             chkboxBit.BackColor = SystemColors.Control
             chkboxBit.ForeColor = SystemColors.ControlText
         End If
+        ShowBitStatus(chkboxBit, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Mono draws a checked box in its BackColor and paints CheckedBackColor on the focused box
+    ''' whether it is checked or not, so both take the colour of the bit's state.
+    ''' </summary>
+    Private Sub ShowBitStatus(sender As Object, e As EventArgs) Handles chkboxBit.CheckedChanged
+        Dim statusColor = If(chkboxBit.Checked, Color.GreenYellow, If(readProp, SystemColors.ScrollBar, SystemColors.Control))
+        chkboxBit.BackColor = statusColor
+        chkboxBit.FlatAppearance.CheckedBackColor = statusColor
     End Sub
 
     ''' <summary>

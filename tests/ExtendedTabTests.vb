@@ -60,6 +60,61 @@ Public Class ExtendedTabTests
     End Sub
 
     <Fact>
+    Public Sub MouseWheelScrollsOneRegisterANotch()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Dim tab3 = Extended(form)
+            Dim panel = DirectCast(Field(tab3, "panelRegCtrl"), Panel)
+            Dim scroll = DirectCast(Field(tab3, "vsScroll"), VScrollBar)
+            Dim wheel = GetType(Control).GetMethod("OnMouseWheel", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            ' Mono raises the wheel with plain MouseEventArgs.
+            wheel.Invoke(panel, {New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120)})
+            Assert.Equal(1, scroll.Value)
+            Assert.Equal("VBAT/VSYS_STATUS", Rows(tab3)(0).RegCmd)
+            wheel.Invoke(panel, {New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120)})
+            Assert.Equal(0, scroll.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScrolledRowsShowAndChangeOnlyTheirOwnRegister()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Dim tab3 = Extended(form)
+            Dim scroll = DirectCast(Field(tab3, "vsScroll"), VScrollBar)
+            For down = 1 To 7
+                scroll.Value = down
+            Next
+            Dim shown = Rows(tab3)
+            Assert.Equal("IBUS_LIM_SET", shown(0).RegCmd)
+            shown(1).txtboxWriteDec.Text = "1000"
+            userInfo.UserInfoValues("IOTG_LIM_SET").Value = 64
+            For Each row In shown
+                Dim isOwn = row.RegCmd = "IOTG_LIM_SET"
+                Assert.Equal(If(isOwn, "64", "0"), row.txtboxReadDec.Text)
+                Assert.Equal(If(row.RegCmd = "ICC_LIM_SET", 1000, 0), userInfo.UserInfoValues(row.RegCmd).WriteValue)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BitButtonsLightExactlyTheSetBits()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Dim row = Rows(Extended(form)).Single(Function(r) r.RegCmd = "IBUS_LIM_SET")
+            row.txtboxWriteDec.Text = "992"
+            Dim bits = Descendants(Of CheckBox)(row)
+            Click(bits(2))
+            For Each bit In bits
+                Dim isSet = (992 + &H2000) And DirectCast(bit.Parent, bitButton).Value
+                Assert.Equal(isSet <> 0, bit.Checked)
+                Assert.Equal(If(isSet <> 0, Color.GreenYellow, SystemColors.Control), bit.BackColor)
+                Assert.Equal(bit.BackColor, bit.FlatAppearance.CheckedBackColor)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MacroRunsItsStepsAndLeavesRowsAsTheyWere()
         TestEnv.Prepare()
         Using form As New Form1()

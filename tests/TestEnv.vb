@@ -44,8 +44,8 @@ Public Module TestEnv
     ''' <summary>
     ''' Clicks a button of a window that the test does not show, where PerformClick does nothing.
     ''' </summary>
-    Public Sub Click(button As Button)
-        GetType(Button).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    Public Sub Click(button As ButtonBase)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
     End Sub
 
     Public Sub Invoke(owner As Object, name As String)
