@@ -45,7 +45,7 @@ Partial Class AboutBox
         '
         Me.lblVersion.Location = New System.Drawing.Point(8, 23)
         Me.lblVersion.Name = "lblVersion"
-        Me.lblVersion.Size = New System.Drawing.Size(176, 13)
+        Me.lblVersion.Size = New System.Drawing.Size(176, 16)
         Me.lblVersion.TabIndex = 1
         Me.lblVersion.Text = "Label1"
         Me.lblVersion.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -202,14 +202,14 @@ Public Class Form1
 
         If software_edition = EDITION.USER_EDITION Then
             ' The file is looked up in the current working directory, not the program's folder. If
-            ' it is missing, Process.Start throws and the message below is shown.
+            ' it is missing, OpenWithDesktop throws and the message below is shown.
             filePath = IO.Directory.GetCurrentDirectory() & "\BD99954 Software User Manual_V1.0_11172017.pdf"
         Else
             filePath = IO.Directory.GetCurrentDirectory() & "\BD99954 Software User Manual_V1.0_11172017_Branoria Edition.pdf"
         End If
 
         Try
-            Process.Start(filePath)
+            OpenWithDesktop(filePath)
         Catch ex As Exception
             MessageBox.Show("Cannot Find the User Manual", "USER MANUAL", MessageBoxButtons.OK)
         End Try
@@ -218,7 +218,19 @@ Public Class Form1
 
     Private Sub DatasheetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DatasheetToolStripMenuItem.Click
         Dim url As String = "http://www.chipvendor.example/web/global/products/-/product/BD99954MWV"
-        Process.Start(url)
+        OpenWithDesktop(url)
+    End Sub
+
+    ' Mono cannot shell-open a document or an address on Unix, so there the desktop's opener is
+    ' started with it, and a missing document throws as Process.Start does elsewhere.
+    Private Sub OpenWithDesktop(target As String)
+        If Environment.OSVersion.Platform <> PlatformID.Unix Then
+            Process.Start(target)
+        ElseIf target.Contains("://") OrElse IO.File.Exists(target) Then
+            Process.Start("xdg-open", ControlChars.Quote & target.Replace("\", "/") & ControlChars.Quote)
+        Else
+            Throw New IO.FileNotFoundException(target)
+        End If
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged

@@ -48,7 +48,7 @@ Partial Class FormDeviceList
         '
         'btnSelect
         '
-        Me.btnSelect.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnSelect.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnSelect.Location = New System.Drawing.Point(36, 61)
         Me.btnSelect.Name = "btnSelect"
         Me.btnSelect.Size = New System.Drawing.Size(75, 23)

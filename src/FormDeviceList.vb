@@ -27,7 +27,7 @@ Public Class FormDeviceList
 
     Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelect.Click
         Try
-            ' A nonzero result leaves SelectedDevice unchanged.
+            ' A nonzero result leaves the form open and SelectedDevice unchanged.
             If DLL.USB_Check(cmbDevList.Text) <> 0 Then
                 MessageBox.Show("Unable to Open Device, Please Check the Device", "ERROR MESSAGE", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -35,6 +35,8 @@ Public Class FormDeviceList
 
             Me.SelectedDevice = cmbDevList.Text
 
+            ' Ends the dialog; SELECT itself has no DialogResult, so an error above keeps it open.
+            Me.DialogResult = DialogResult.OK
             Me.Hide()
         Catch ex As Exception
 

@@ -47,7 +47,7 @@ Public Class AdapterTests
         TestEnv.Prepare()
         Environment.SetEnvironmentVariable(AdapterList, "EVB0,EVB1")
         Try
-            Using form As New Form1()
+            Using form As New Form1(), answer = AnswerMessageBoxes()
                 Retire(form)
                 Dim chooser As New Timer With {.Interval = 200}
                 AddHandler chooser.Tick,
@@ -55,8 +55,11 @@ Public Class AdapterTests
                         Dim list = Application.OpenForms.OfType(Of FormDeviceList)().FirstOrDefault()
                         If list Is Nothing OrElse Not list.Visible Then Return
                         chooser.Stop()
-                        list.cmbDevList.Text = "EVB1"
-                        list.btnSelect.PerformClick()
+                        ' An adapter that is not served leaves the list open for another choice.
+                        For Each name In {"EVB9", "EVB1"}
+                            list.cmbDevList.Text = name
+                            list.btnSelect.PerformClick()
+                        Next
                     End Sub
                 chooser.Start()
                 form.ChangeDeviceToolStripMenuItem.PerformClick()
