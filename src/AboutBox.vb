@@ -7,7 +7,7 @@ Public Class AboutBox
         Dim thisVersion As String = "v1.0"
         ' The build date is the executable file's last-write time, not a value fixed at compile
         ' time.
-        strVer = File.GetLastWriteTime(Application.ExecutablePath).ToString("MMMM dd, yyyy hh:mm:ss")
+        strVer = File.GetLastWriteTime(Application.ExecutablePath).ToString("MMMM dd, yyyy HH:mm:ss")
 
         lblVersion.Text = thisVersion
         lblBuildDate.Text = "Build: " & strVer

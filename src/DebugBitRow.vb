@@ -200,8 +200,8 @@ Public Class DebugBitRow
     End Sub
 
     Public Sub WriteData()
-        ' The written value is the decimal box text, passed as a string; regVal is not used here.
-        WriteFunc.Invoke(command, txtboxWriteDec.Text)
+        ' The written value is the decimal box text, an empty box as 0; regVal is not used here.
+        WriteFunc.Invoke(command, Val(txtboxWriteDec.Text))
     End Sub
 
     Public Sub ReadData()
@@ -232,10 +232,10 @@ Public Class DebugBitRow
 
     Private Sub txtboxWriteDec_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtboxWriteDec.TextChanged
 
-        'Convert the number in dec to hex
+        'Convert the number in dec to hex; only a whole number from 0 to 65535 is taken
         If txtboxWriteDec.Text = "" Then
             txtboxWriteHex.Text = ""
-        ElseIf IsNumeric(txtboxWriteDec.Text) And Not txtboxWriteDec.Text.Contains("-") Then
+        ElseIf UShort.TryParse(txtboxWriteDec.Text, Globalization.NumberStyles.None, Nothing, Nothing) And Not txtboxWriteDec.Text.Contains("-") Then
             saveText = txtboxWriteDec.Text
             regVal = txtboxWriteDec.Text
             txtboxWriteHex.Text = Hex(txtboxWriteDec.Text)

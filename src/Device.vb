@@ -163,7 +163,10 @@ Public Class Device
 
         dataExist = usbMod.ReadI2C(slaveAddr, regAddr, DataRead, readLen)
         lRegValue = JoinByte(DataRead(readStart + 1), DataRead(readStart))
-        registerValues(regAddr).RegValue = lRegValue
+        ' A short read leaves DataRead holding an earlier reply, so the cache keeps its value.
+        If dataExist = readLen Then
+            registerValues(regAddr).RegValue = lRegValue
+        End If
         Dim ActValue As UShort = setRegBitValues(lRegValue, frstBit, lstBit)
 
         ' The Integer return lets -1 signal a short read apart from any 16-bit field value.
@@ -195,7 +198,10 @@ Public Class Device
 
         dataExist = usbMod.ReadI2C(slaveAddr, regAddr, DataRead, readLen)
         lRegValue = JoinByte(DataRead(readStart + 1), DataRead(readStart))
-        debugregValues(regAddr).RegValue = lRegValue
+        ' A short read leaves DataRead holding an earlier reply, so the cache keeps its value.
+        If dataExist = readLen Then
+            debugregValues(regAddr).RegValue = lRegValue
+        End If
         Dim ActValue As UShort = setRegBitValues(lRegValue, frstBit, lstBit)
 
         If dataExist <> readLen Then

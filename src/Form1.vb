@@ -365,7 +365,7 @@ Public Class Form1
         ' In VB, comparing a String to Nothing with = is also true for "", so an empty description
         ' triggers a new enumeration.
         If devSelected = Nothing Then
-            usbMod.GetDeviceList(listOfDevConn)
+            numDevCon = usbMod.GetDeviceList(listOfDevConn)
             devSelected = usbMod.DeviceDesc
         End If
 

@@ -39,7 +39,7 @@ Public Class FormDeviceList
             Me.DialogResult = DialogResult.OK
             Me.Hide()
         Catch ex As Exception
-
+            MessageBox.Show("Unable to Open Device, Please Check the Device", "ERROR MESSAGE", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -79,8 +79,8 @@ Public Class Register
 
         InitValMasking = curRegValue And MaskBit
 
-        'shift the register value
-        registerVal = registerVal << (strtBit And &HF)
+        'shift the register value, keeping only the bits of the field
+        registerVal = (registerVal << (strtBit And &HF)) And (MaskBit Xor &HFFFF)
 
 
         'combine the shifted value with the current value outside the bit range

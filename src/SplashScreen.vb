@@ -30,6 +30,8 @@ Public Class SplashScreen
     Private Sub update_image_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles update_image.Tick
         ' Static keeps the step between ticks.
         Static selector As Integer = Battery_State.Low
+        ' Each resource read makes a new bitmap, so the one shown before is released below.
+        Dim shownImage As Image = picboxBatteryState.BackgroundImage
 
         Select Case selector
             Case Battery_State.Low
@@ -43,6 +45,9 @@ Public Class SplashScreen
             Case Battery_State.High
                 picboxBatteryState.BackgroundImage = My.Resources.Battery100
         End Select
+        If shownImage IsNot Nothing Then
+            shownImage.Dispose()
+        End If
 
         selector += 1
 
@@ -53,5 +58,11 @@ Public Class SplashScreen
 
     End Sub
 
+    ''' <summary>
+    ''' The timer is not one of the form's components, so it is released with the form here.
+    ''' </summary>
+    Private Sub SplashScreen_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        update_image.Dispose()
+    End Sub
 
 End Class

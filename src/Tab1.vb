@@ -1613,8 +1613,12 @@ Public Class Tab1
     ''' </summary>
     Private Sub txtBoxSlaveAddr_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtboxSlaveAddr.LostFocus
         ' The text is parsed as hex: "09" gives 9 and "1A" gives 26. MaxLength 2 keeps the value
-        ' within a byte, but empty or non-hex text makes CByte throw.
-        DevClass.SlaveAddress = CByte("&H" + txtboxSlaveAddr.Text)
+        ' within a byte; empty or non-hex text keeps the current address and shows it again.
+        Try
+            DevClass.SlaveAddress = CByte("&H" + txtboxSlaveAddr.Text)
+        Catch ex As InvalidCastException
+            txtboxSlaveAddr.Text = DevClass.SlaveAddress.ToString("X2")
+        End Try
         DevClass.SetMapSel(0, 1)
     End Sub
 

@@ -1250,8 +1250,13 @@ Partial Public Class Tab2
 
     'Slave Address
     Private Sub txtBoxSlaveAddr_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtboxSlaveAddr.LostFocus
-        ' "&H" makes CByte read the text as hex. Empty or non-hex text throws here.
-        DevClass.SlaveAddress = CByte("&H" & txtboxSlaveAddr.Text)
+        ' "&H" makes CByte read the text as hex. Empty or non-hex text keeps the current address
+        ' and shows it again.
+        Try
+            DevClass.SlaveAddress = CByte("&H" & txtboxSlaveAddr.Text)
+        Catch ex As InvalidCastException
+            txtboxSlaveAddr.Text = DevClass.SlaveAddress.ToString("X2")
+        End Try
         DevClass.SetMapSel(0, 1)
     End Sub
 

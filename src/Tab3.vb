@@ -159,43 +159,47 @@ Public Class Tab3
         rowCount = 1
         bitCount = 0
 
-        ' Skips the header line.
-        stringStream.ReadLine()
+        Try
+            ' Skips the header line.
+            stringStream.ReadLine()
 
-        While Not stringStream.EndOfStream
+            While Not stringStream.EndOfStream
 
-            regName = stringStream.ReadLine()
-            parsedString = regName.Split(",")
+                regName = stringStream.ReadLine()
+                parsedString = regName.Split(",")
 
 
-            ' The split on commas is plain, so a name or description containing a comma changes
-            ' the field count and the row is rejected.
-            If parsedString.Count = TOTAL_ELEMENTS Then
-                For bitCount = 0 To NUM_BITS - 1
-                    ' At bitCount 0, ReDim Preserve allocates a fresh array, so every register
-                    ' gets its own name array. Without it, all dictionary entries would share one
-                    ' array and show the last row's names.
-                    ReDim Preserve strName(bitCount)
-                    strName(bitCount) = parsedString(bitCount + 1)
-                Next
-                ' A register name repeated in the file makes Dictionary.Add throw.
-                bitName.Add(parsedString(0), strName)
-            Else
-                errorRows = errorRows & (rowCount + 1).ToString + ","
-            End If
-            ' Every data row takes a slot, even a rejected one, so scroll positions follow file
-            ' order. More than 257 data rows overflow regbitName and throw.
-            regbitName(rowCount - 1) = parsedString(0)
-            rowCount += 1
-        End While
+                ' The split on commas is plain, so a name or description containing a comma changes
+                ' the field count and the row is rejected.
+                If parsedString.Count = TOTAL_ELEMENTS Then
+                    For bitCount = 0 To NUM_BITS - 1
+                        ' At bitCount 0, ReDim Preserve allocates a fresh array, so every register
+                        ' gets its own name array. Without it, all dictionary entries would share one
+                        ' array and show the last row's names.
+                        ReDim Preserve strName(bitCount)
+                        strName(bitCount) = parsedString(bitCount + 1)
+                    Next
+                    ' A register name repeated in the file makes Dictionary.Add throw.
+                    bitName.Add(parsedString(0), strName)
+                Else
+                    errorRows = errorRows & (rowCount + 1).ToString + ","
+                End If
+                ' Every data row takes a slot, even a rejected one, so scroll positions follow file
+                ' order. More than 257 data rows overflow regbitName and throw.
+                regbitName(rowCount - 1) = parsedString(0)
+                rowCount += 1
+            End While
+        Finally
+            ' A repeated register name or more than 257 data rows throws above; the file is closed
+            ' all the same.
+            stringStream.Close()
+        End Try
         errorRows = errorRows.Trim(",")
 
         If errorRows <> "" Then
             errorMsg = String.Format("Row/s {0} of BitNames is/are invalid, please check the values", errorRows)
             MessageBox.Show(errorMsg, "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
-
-        stringStream.Close()
     End Sub
 
     Private Sub ParseBitDesc()
@@ -603,9 +607,13 @@ Public Class Tab3
 
 #Region " Panel Control Events"
     Private Sub textBoxSlaveAddr_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtboxSlaveAddr.LostFocus
-        ' Text is read as hex. MaxLength 2 keeps it within 00 to FF, so it fits a Byte; non-hex
-        ' text makes CByte throw.
-        DevClass.SlaveAddress = CByte("&H" + txtboxSlaveAddr.Text)
+        ' Text is read as hex. MaxLength 2 keeps it within 00 to FF, so it fits a Byte; empty or
+        ' non-hex text keeps the current address and shows it again.
+        Try
+            DevClass.SlaveAddress = CByte("&H" + txtboxSlaveAddr.Text)
+        Catch ex As InvalidCastException
+            txtboxSlaveAddr.Text = DevClass.SlaveAddress.ToString("X2")
+        End Try
         DevClass.SetMapSel(0, BD99954_GlobalDev.BDPage.Page1)
     End Sub
     Private Sub btnDump_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDump.Click
@@ -658,27 +666,32 @@ Public Class Tab3
 
         If result = DialogResult.OK Then
             filestream = New StreamReader(openFileloc.FileName)
-            ' Skips the header written by btnDump_Click.
-            regName = filestream.ReadLine
-
-            While Not filestream.EndOfStream
+            Try
+                ' Skips the header written by btnDump_Click.
                 regName = filestream.ReadLine
-                parsedString = regName.Split(",")
-                ' Each line is matched by address against every register from the bit-name CSV,
-                ' and every match gets the value. Only WriteValue changes; nothing reaches the
-                ' device until WRITE ALL. A line with fewer than two fields, or with non-hex text,
-                ' throws.
-                For Each kvp As KeyValuePair(Of String, String()) In bitName
-                    parsedString(regValue) = parsedString(regValue).Trim("'")
-                    tempVar = userInfo.UserInfoValues(kvp.Key).RegisterAddress
-                    ' '3E,'1A2 matches address &H3E and sets WriteValue to 418.
-                    If tempVar = Int("&H" + parsedString(regValue)) Then
-                        parsedString(regAddr) = parsedString(regAddr).Trim("'")
-                        userInfo.UserInfoValues(kvp.Key).WriteValue = CInt(Int("&H" + parsedString(regAddr)))
-                    End If
-                Next
-            End While
-            filestream.Close()
+
+                While Not filestream.EndOfStream
+                    regName = filestream.ReadLine
+                    parsedString = regName.Split(",")
+                    ' Each line is matched by address against every register from the bit-name CSV,
+                    ' and every match gets the value. Only WriteValue changes; nothing reaches the
+                    ' device until WRITE ALL. A line with fewer than two fields, or with non-hex text,
+                    ' stops the load with a message; the lines before it have been taken.
+                    For Each kvp As KeyValuePair(Of String, String()) In bitName
+                        parsedString(regValue) = parsedString(regValue).Trim("'")
+                        tempVar = userInfo.UserInfoValues(kvp.Key).RegisterAddress
+                        ' '3E,'1A2 matches address &H3E and sets WriteValue to 418.
+                        If tempVar = Int("&H" + parsedString(regValue)) Then
+                            parsedString(regAddr) = parsedString(regAddr).Trim("'")
+                            userInfo.UserInfoValues(kvp.Key).WriteValue = CInt(Int("&H" + parsedString(regAddr)))
+                        End If
+                    Next
+                End While
+            Catch ex As Exception
+                MessageBox.Show("The file has an invalid row, please check the values", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                filestream.Close()
+            End Try
         End If
     End Sub
     Private Sub btnWriteAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnWriteAll.Click
@@ -724,9 +737,10 @@ Public Class Tab3
         result = openFileloc.ShowDialog()
 
         If result = DialogResult.OK Then
-            ' Cleared before parsing, so a rejected row returns with the rows before it still
-            ' listed, and Execute keeps its previous state.
+            ' Cleared before parsing, and Execute stays off until every row has been taken, so a
+            ' rejected row leaves no part of the macro to run.
             cmdList.Clear()
+            btnExecute.Enabled = False
             filestream = New StreamReader(openFileloc.FileName)
             regName = filestream.ReadLine.ToUpper
 
@@ -833,10 +847,9 @@ Public Class Tab3
                 i = i + 1
             End While
             filestream.Close()
+            btnExecute.Enabled = True
         End If
-        ' Outside the If, so Execute is enabled even when the dialog is cancelled, and it then
-        ' runs whatever list was loaded before.
-        btnExecute.Enabled = True
+        ' A cancelled dialog leaves the list and Execute as they were.
     End Sub
 
     Private Sub btnExecute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnExecute.Click

@@ -231,9 +231,9 @@ Public Class Tab4
                 ReDim Preserve listVal(index)
 
                 listCmd(index) = uiInfo.Command
-                ' The decimal text box is converted to Integer implicitly, so non-numeric text
-                ' throws here.
-                listVal(index) = entry.Value.txtboxWriteDec.Text
+                ' The decimal text box holds a whole number or nothing; Val reads an empty box
+                ' as 0.
+                listVal(index) = Val(entry.Value.txtboxWriteDec.Text)
                 index += 1
             End If
         Next
@@ -285,9 +285,13 @@ Public Class Tab4
 #Region "Button Click"
     Private Sub textBoxSlaveAddr_LostFocus(sender As Object, e As EventArgs) Handles txtboxSlaveAddr.LostFocus
         ' The text is parsed as hex, so "09" gives 9 and "1F" gives 31; MaxLength 2 keeps it
-        ' within a byte (FF = 255). Empty or non-hex text makes CByte throw. This runs on every
-        ' focus loss, even when the text is unchanged.
-        DevClass.SlaveAddress = CByte("&H" + txtboxSlaveAddr.Text)  'update slaveAddress
+        ' within a byte (FF = 255). Empty or non-hex text keeps the current address and shows it
+        ' again. This runs on every focus loss, even when the text is unchanged.
+        Try
+            DevClass.SlaveAddress = CByte("&H" + txtboxSlaveAddr.Text)  'update slaveAddress
+        Catch ex As InvalidCastException
+            txtboxSlaveAddr.Text = DevClass.SlaveAddress.ToString("X2")
+        End Try
         DevClass.SetMapSel(60, 2)
     End Sub
 

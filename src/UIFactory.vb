@@ -184,7 +184,7 @@ Public Class UIFactory
         UserInfoValues.Add("VBAT_VAL", New UIInfo("Battery Voltage Measurement Value. RANGE: 0 to 19,200 mV", "VBAT_VAL", &H54, 1 << &H0, "mV", &H0, &H4B00, 0, True))
         UserInfoValues.Add("VBAT_AVE_VAL", New UIInfo("Battery Voltage Measurement Average Value. RANGE: 0 to 19,200 mV", "VBAT_AVE_VAL", &H55, 1 << &H0, "mV", &H0, &H4B00, 0, True))
         ' This uses the same raw-to-degree rule as THERM_TH_SET: raw 10 reads as 190 deg-C.
-        UserInfoValues.Add("THERM_VAL", New UIInfo("Temperature Measurement Value (200-THERM_VAL[7:0]) deg-C. RANGE: -55 to 200 deg-C", "THERM_VAL", &H56, 1 << &H0, "", &H0, &HFF, 0, False))
+        UserInfoValues.Add("THERM_VAL", New UIInfo("Temperature Measurement Value (200-THERM_VAL[7:0]) deg-C. RANGE: -55 to 200 deg-C", "THERM_VAL", &H56, 1 << &H0, "", &H0, &HFF, 0, True))
         UserInfoValues.Add("VTH_VAL", New UIInfo("Thermistor Measurement Voltage Value", "VTH_VAL", &H57, 1 << &H0, "", &H0, &HFFF, 0, True))
         ' &H4000 = 16,384, one more than the &H3FFF top used by the input-limit settings.
         UserInfoValues.Add("IACP_VAL", New UIInfo("Input Current (between ACP-ACN) Measurement Value. RANGE: 0 to 16,384 mA", "IACP_VAL", &H58, 1 << &H0, "mA", &H0, &H4000, 0, True))

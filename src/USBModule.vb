@@ -85,14 +85,15 @@ Public Class USBModule
             DLL.USB_Send(HANDLE, readData(0), 6, SelectedDevice)
             rLength = DLL.USB_Read(HANDLE)
 
-            ' A zero count skips the loop. DataRead must hold at least rLength bytes.
+            ' A zero count skips the loop. A reply longer than DataRead, or a failed call, returns
+            ' 0, so no caller takes unfilled entries for data.
             For i = 0 To rLength - 1
                 DataRead(i) = DLL.ReadData(i)
             Next
 
 
         Catch ex As Exception
-
+            rLength = 0
         End Try
 
         Return rLength
@@ -141,7 +142,7 @@ Public Class USBModule
             Next
 
         Catch ex As Exception
-
+            rLength = 0
         End Try
 
         Return rLength

@@ -37,6 +37,8 @@ Public Class bitButton
     Public Sub ChangeBit(ByVal cmd As String, ByVal bitDesc As String, ByVal isReadOnly As Boolean)
         chkboxBit.Text = cmd
         readProp = isReadOnly
+        ' A click on a read-only bit leaves it as it is.
+        chkboxBit.AutoCheck = Not isReadOnly
         ToolTipBitDesc.SetToolTip(chkboxBit, bitDesc)
 
         If (isReadOnly) Then
@@ -60,9 +62,13 @@ Public Class bitButton
     End Sub
 
     ''' <summary>
-    ''' This handles Click, not CheckedChanged, so SetBitStatus never calls setRegVal.
+    ''' This handles Click, not CheckedChanged, so SetBitStatus never calls setRegVal. A read-only
+    ''' bit never calls it.
     ''' </summary>
     Private Sub chkboxBit_CheckedChanged(sender As Object, e As EventArgs) Handles chkboxBit.Click
+        If (readProp) Then
+            Return
+        End If
         If (chkboxBit.Checked) Then
             setRegVal.Invoke(bitValue)
         Else

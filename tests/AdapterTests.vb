@@ -14,6 +14,22 @@ Public Class AdapterTests
     End Sub
 
     <Fact>
+    Public Sub FailedReadKeepsTheOtherFieldsOfItsRegister()
+        TestEnv.Prepare()
+        Dim dev As New Device(9)
+        dev.CloseLog()
+        dev.WriteCmd("IBUS_LIM_SET", 125)
+        dev.ReadCmd("IBUS_LIM_SET")
+        Using answer = AnswerMessageBoxes()
+            Environment.SetEnvironmentVariable(AdapterList, ",")
+            Assert.Equal(-1, dev.ReadCmd("PROCHOT_EN[0]"))
+            Environment.SetEnvironmentVariable(AdapterList, Nothing)
+        End Using
+        dev.WriteCmd("PROCHOT_EN[1]", 0)
+        Assert.Equal(0, dev.ReadCmd("PROCHOT_CTRL_SET"))
+    End Sub
+
+    <Fact>
     Public Sub TransferToAnotherSlaveAddressIsNotAcknowledged()
         TestEnv.Prepare()
         Dim usbMod = DirectCast(USBModule.Instance, USBModule)

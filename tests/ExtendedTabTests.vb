@@ -21,6 +21,10 @@ Public Class ExtendedTabTests
             Dim row = Rows(Extended(form)).Single(Function(r) r.RegCmd = "IBUS_LIM_SET")
             row.txtboxWriteDec.Text = "4000"
             Assert.Equal("FA0", row.txtboxWriteHex.Text)
+            ' A value wider than the 16-bit register is turned away.
+            row.txtboxWriteDec.Text = "99999"
+            Assert.Equal("4000", row.txtboxWriteDec.Text)
+            Assert.Equal(4000, userInfo.UserInfoValues("IBUS_LIM_SET").WriteValue)
             Click(row.btnWrite)
             userInfo.UserInfoValues("IBUS_LIM_SET").Value = 0
             Click(row.btnRead)
@@ -101,7 +105,8 @@ Public Class ExtendedTabTests
     Public Sub BitButtonsLightExactlyTheSetBits()
         TestEnv.Prepare()
         Using form As New Form1()
-            Dim row = Rows(Extended(form)).Single(Function(r) r.RegCmd = "IBUS_LIM_SET")
+            Dim tab3 = Extended(form)
+            Dim row = Rows(tab3).Single(Function(r) r.RegCmd = "IBUS_LIM_SET")
             row.txtboxWriteDec.Text = "992"
             Dim bits = Descendants(Of CheckBox)(row)
             Click(bits(2))
@@ -111,6 +116,11 @@ Public Class ExtendedTabTests
                 Assert.Equal(If(isSet <> 0, Color.GreenYellow, SystemColors.Control), bit.BackColor)
                 Assert.Equal(bit.BackColor, bit.FlatAppearance.CheckedBackColor)
             Next
+            ' A read-only register's bits do not change.
+            Dim status = Descendants(Of CheckBox)(Rows(tab3).Single(Function(r) r.RegCmd = "CHGSTM_STATUS"))
+            Click(status(1))
+            Assert.DoesNotContain(status, Function(b) b.Checked)
+            Assert.Equal(0, userInfo.UserInfoValues("CHGSTM_STATUS").WriteValue)
         End Using
     End Sub
 
@@ -150,6 +160,29 @@ Public Class ExtendedTabTests
     End Sub
 
     <Fact>
+    Public Sub LoadsStopAtABadRowWithItsMessage()
+        TestEnv.Prepare()
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "loads")).FullName
+        Using form As New Form1(), answer = AnswerMessageBoxes()
+            Dim tab3 = Extended(form)
+            Dim load = Sub(button As String, name As String, lines As String())
+                           IO.File.WriteAllLines(IO.Path.Combine(folder, name), lines)
+                           Using AnswerFileDialog(IO.Path.Combine(folder, name))
+                               Click(DirectCast(Field(tab3, button), Button))
+                           End Using
+                       End Sub
+            Dim execute = DirectCast(Field(tab3, "btnExecute"), Button)
+            load("btnLoadMacro", "whole.mcr", {"MACRO", "W,IBUS_LIM_SET,1F4", "R,IBUS_LIM_SET"})
+            Assert.True(execute.Enabled)
+            load("btnLoadMacro", "bad.mcr", {"MACRO", "W,ICC_LIM_SET,60", "W,NOPE,1"})
+            Assert.False(execute.Enabled)
+
+            load("btnLoad", "dump.csv", {"REG_ADDR,REG_VALUE", "'7,'1F4", ""})
+            Assert.Equal(500, userInfo.UserInfoValues("IBUS_LIM_SET").WriteValue)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DebugTabReadsAndWritesEveryRegister()
         TestEnv.Prepare()
         Dim dev As New Device(9)
@@ -159,9 +192,13 @@ Public Class ExtendedTabTests
         Assert.Equal(128, rows.Count)
         rows.Single(Function(r) r.RegCmd = "RESERVE_REG0").txtboxWriteDec.Text = "17"
         rows.Single(Function(r) r.RegCmd = "RESERVE_REG1").txtboxWriteDec.Text = "4660"
+        ' An emptied box writes 0.
+        dev.WriteDebugCmd("RESERVE_OTPREG1", 7, False, True)
+        rows.Single(Function(r) r.RegCmd = "RESERVE_OTPREG1").txtboxWriteDec.Text = ""
         Click(DirectCast(Field(tab4, "btnWriteAll"), Button))
         Assert.Equal(17, dev.ReadDebugCmd("RESERVE_REG0"))
         Assert.Equal(4660, dev.ReadDebugCmd("RESERVE_REG1"))
+        Assert.Equal(0, dev.ReadDebugCmd("RESERVE_OTPREG1"))
 
         dev.WriteDebugCmd("RESERVE_OTPREG0", 5, False, True)
         Click(DirectCast(Field(tab4, "btnReadAll"), Button))

@@ -46,6 +46,28 @@ Public Class ProfileTabTests
     End Sub
 
     <Fact>
+    Public Sub SlaveAddressBoxesKeepTheAddressOnEmptyOrNonHexText()
+        TestEnv.Prepare()
+        Using form As New Form1()
+            Retire(form)
+            Dim dev = DirectCast(Field(form, "DevClass"), Device)
+            For Each page In {"cTab1", "cTab2", "cTab3", "cTab4"}
+                Dim box = DirectCast(Field(Field(form, page), "txtboxSlaveAddr"), TextBox)
+                box.Text = "0A"
+                LoseFocus(box)
+                For Each bad In {"", "G"}
+                    box.Text = bad
+                    LoseFocus(box)
+                    Assert.Equal(10, CInt(dev.SlaveAddress))
+                    Assert.Equal("0A", box.Text)
+                Next
+                box.Text = "09"
+                LoseFocus(box)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PollLightsIndicatorsAndDrawsMeasuredProfileWhileCharging()
         TestEnv.Prepare()
         Using form As New Form1()

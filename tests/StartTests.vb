@@ -14,6 +14,15 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub SplashScreenStopsItsAnimationWithTheForm()
+        Dim splash As New SplashScreen()
+        Dim animation = DirectCast(Field(splash, "update_image"), Timer)
+        Assert.True(animation.Enabled)
+        splash.Dispose()
+        Assert.False(animation.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub StatusLabelFollowsTheAdapter()
         TestEnv.Prepare()
         Try

@@ -77,6 +77,24 @@ Public Module TestEnv
         Return answer
     End Function
 
+    ''' <summary>
+    ''' Chooses a file in the next file dialog that Mono opens, as a user types its path and clicks
+    ''' Open.
+    ''' </summary>
+    Public Function AnswerFileDialog(path As String) As Timer
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm")
+                If dialog Is Nothing Then Return
+                answer.Stop()
+                Descendants(Of ComboBox)(dialog).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                Descendants(Of Button)(dialog).First(Function(b) b.Text = "Open").PerformClick()
+            End Sub
+        answer.Start()
+        Return answer
+    End Function
+
     Public Function Descendants(Of T As Control)(parent As Control) As List(Of T)
         Dim found As New List(Of T)
         For Each child As Control In parent.Controls
