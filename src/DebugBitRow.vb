@@ -235,7 +235,7 @@ Public Class DebugBitRow
         'Convert the number in dec to hex; only a whole number from 0 to 65535 is taken
         If txtboxWriteDec.Text = "" Then
             txtboxWriteHex.Text = ""
-        ElseIf UShort.TryParse(txtboxWriteDec.Text, Globalization.NumberStyles.None, Nothing, Nothing) And Not txtboxWriteDec.Text.Contains("-") Then
+        ElseIf UShort.TryParse(txtboxWriteDec.Text, Globalization.NumberStyles.None, Nothing, Nothing) Then
             saveText = txtboxWriteDec.Text
             regVal = txtboxWriteDec.Text
             txtboxWriteHex.Text = Hex(txtboxWriteDec.Text)

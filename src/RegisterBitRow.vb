@@ -396,7 +396,7 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
             txtboxWriteDec.Text = CStr(0)
         End If
         ' If the value being input is not a whole number from 0 to 65535, the register's range, don't save it!
-        If (UShort.TryParse(txtboxWriteDec.Text, Globalization.NumberStyles.None, Nothing, Nothing) And (txtboxWriteDec.Text.Contains("-") = False)) Then
+        If (UShort.TryParse(txtboxWriteDec.Text, Globalization.NumberStyles.None, Nothing, Nothing)) Then
             saveText = txtboxWriteDec.Text
             ' This statement sets the register value, instead of using the RegisterValue property.
             ' It was done to stop a recursive loop from occurring. (Hex, Dec, Hex, Dec, Hex, Dec...)
