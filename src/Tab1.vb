@@ -321,7 +321,7 @@ Public Class Tab1
         'Slave Address
         lblSlaveAddr.BackColor = System.Drawing.SystemColors.ActiveCaption
         lblSlaveAddr.BorderStyle = BorderStyle.FixedSingle
-        lblSlaveAddr.Font = New System.Drawing.Font("Microsoft Sans Seris", 9.75!, Drawing.FontStyle.Bold)
+        lblSlaveAddr.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, Drawing.FontStyle.Bold)
         lblSlaveAddr.Text = "Slave Address"
         lblSlaveAddr.AutoSize = True
         lblSlaveAddr.TextAlign = ContentAlignment.MiddleCenter

@@ -481,7 +481,7 @@ Partial Public Class Tab2
         'Slave Address Control
         lblSlaveAddr.BackColor = SystemColors.ActiveCaption
         lblSlaveAddr.BorderStyle = BorderStyle.FixedSingle
-        lblSlaveAddr.Font = New Font("Microsoft Sans Seris", 9.75, FontStyle.Bold)
+        lblSlaveAddr.Font = New Font("Microsoft Sans Serif", 9.75, FontStyle.Bold)
         lblSlaveAddr.Text = "Slave Address"
         lblSlaveAddr.AutoSize = True
         lblSlaveAddr.TextAlign = ContentAlignment.MiddleCenter

@@ -359,7 +359,7 @@ Public Class Tab3
         With lblSlaveAddr
             .BackColor = Color.FromKnownColor(KnownColor.ActiveCaption)
             .BorderStyle = BorderStyle.FixedSingle
-            .Font = New Font("Microsoft Sans Seris", 9.75, FontStyle.Bold)
+            .Font = New Font("Microsoft Sans Serif", 9.75, FontStyle.Bold)
             .Text = "Slave Address"
             .AutoSize = True
             .TextAlign = ContentAlignment.MiddleCenter

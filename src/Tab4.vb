@@ -135,7 +135,7 @@ Public Class Tab4
 
         lblSlaveAddr.BackColor = SystemColors.ActiveCaption
         lblSlaveAddr.BorderStyle = BorderStyle.FixedSingle
-        lblSlaveAddr.Font = New Font("Microsoft Sans Seris", 9.75!, FontStyle.Bold)
+        lblSlaveAddr.Font = New Font("Microsoft Sans Serif", 9.75!, FontStyle.Bold)
         lblSlaveAddr.Text = "Slave Address"
         lblSlaveAddr.AutoSize = True
         lblSlaveAddr.TextAlign = ContentAlignment.MiddleCenter
