@@ -25,10 +25,6 @@ Public Class CHexTextBox
     Private Sub CHexTextBox_LostFocus(sender As Object, e As EventArgs) Handles MyBase.LostFocus
         Dim sender1 = DirectCast(sender, TextBox)
         sender1.Text = sender1.Text.Trim.ToUpper
-
-        Dim newText As String = sender1.Text
-        sender1.Text = newText
-
     End Sub
 
     Private Sub CHexTextBox_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown

@@ -409,7 +409,6 @@ Public Class Tab1
 
     Private Sub AddIndicator()
 
-        Dim order As Integer = 0
         ' Within each group, the name, bit position, default and current arrays are parallel by
         ' index and sized by the group's NUM_*_INDICATOR constant. Bit positions refer to the
         ' value passed to CheckBitVal in UpdateIndicators and reach bit 15.
@@ -1024,7 +1023,6 @@ Public Class Tab1
         Dim IPRECH_SET As Integer
         Dim ICHG_SET As Integer
         Dim ITERM_SET As Integer
-        Dim IBAT_TRICH As Integer
 
         'Get the current value of read registers and register settings
         charging_state = userInfo.UserInfoValues("CHGSTM_STATE").Value
@@ -1032,7 +1030,6 @@ Public Class Tab1
         VSYS_SET = userInfo.UserInfoValues("VSYSREG_SET").Value
         VPRECHSET = userInfo.UserInfoValues("VPRECHG_TH_SET").Value
         VFASTSET = userInfo.UserInfoValues("VFASTCHG_REG_SET1").Value
-        IBAT_TRICH = userInfo.UserInfoValues("IBATP_VAL").Value
         ITRICH_SET = userInfo.UserInfoValues("ITRICH_SET").Value
         IPRECH_SET = userInfo.UserInfoValues("IPRECH_SET").Value
         ICHG_SET = userInfo.UserInfoValues("ICHG_SET").Value
@@ -1311,8 +1308,6 @@ Public Class Tab1
     Private Sub BatchRead()
 
         Application.DoEvents()
-        Dim nCtr As Integer = Nothing
-        Dim cmdStr() As Byte = Nothing
 
         Dim readCodes() As Byte = New Byte() {7, 8, 29, 30, 17, 24, 26, 20, 21, 22, 23, 12, _
                                               0, 81, 85, 97, 5, 6, 88, 80, 84, 96, 2, 1}

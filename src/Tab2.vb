@@ -920,7 +920,6 @@ Partial Public Class Tab2
     Private Sub BatchRead()
         Application.DoEvents()
         Dim lstCmd() As Byte = Nothing
-        Dim idx As Integer = 0
         ' The list is chosen from the checkbox state at each tick, so toggling EXTIADPEN changes
         ' what the next read covers.
         If chkBoxEXTIADPEN.Checked Then
@@ -1020,7 +1019,6 @@ Partial Public Class Tab2
         Dim cellreg4S As Integer()
 
         Dim idx As Integer = 1 'initializes to 2S
-        Dim i As Integer = 0 'for Loop
 
         'Register Arrays
         sysreg = New String() {"ONE_CELL_MODE", "VSYSVAL_THL_SET", "VSYSVAL_THH_SET", "VPRECHG_TH_SET", _

@@ -69,8 +69,8 @@ Public Class Tab3
     ''' </summary>
     Private bitInfoFilePath As String = Directory.GetCurrentDirectory() & "\bitRowInfo.csv"
     Private bitDescFilePath As String = Directory.GetCurrentDirectory() & "\bitDesc.csv"
-    Private userInfo As UIFactory = DirectCast(UIFactory.Instance, UIFactory)
-    Private regInfo As RegisterInfoFactory = DirectCast(RegisterInfoFactory.Instance, RegisterInfoFactory)
+    Private userInfo As UIFactory = UIFactory.Instance
+    Private regInfo As RegisterInfoFactory = RegisterInfoFactory.Instance
     Private cmdList As New List(Of MacroValues)
     Private regBitRow As New Dictionary(Of String, RegisterBitRow)
     Private bitName As New Dictionary(Of String, String())
@@ -445,9 +445,7 @@ Public Class Tab3
 
         Dim regCount As Integer = 0
         Dim reg As Point
-        Dim regBitName() As String
 
-        regBitName = New String() {"D15", "D14", "D13", "D12", "D111", "D10", "D9", "D8", "D7", "D6", "D5", "D4", "D3", "D2", "D1", "D0"}
         reg.X = 0
         reg.Y = 0
 
@@ -536,7 +534,6 @@ Public Class Tab3
 
     Public Sub BatchRead()
         Dim devAddr() As Byte = Nothing
-        Dim i As Integer = 0
         Dim cnt As Integer = 0
 
         Application.DoEvents()
@@ -721,12 +718,10 @@ Public Class Tab3
         Dim regName As String
         Dim writeName As String
         Dim result As DialogResult
-        Dim strTotalCmds As Integer
         Dim openFileloc As New OpenFileDialog
         Dim macroCmd As MacroValues
         Dim i As Integer
 
-        strTotalCmds = 2
         writeName = ""
         i = 1
         macroCmd = Nothing

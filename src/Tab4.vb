@@ -245,10 +245,8 @@ Public Class Tab4
 
     Public Sub BatchRead()
         Application.DoEvents()
-        Dim Size As Integer
         Dim regAdx() As Byte = Nothing
 
-        Size = 0
         Dim index As Integer = 0
         For Each item In userInfo.DebugUIInfoValues
             ' The first entry seeds the array. The Contains check below then finds that address
