@@ -146,7 +146,7 @@ Public Class Tab3
 
         ' A missing file throws here, so the tab cannot be constructed without both CSV files.
         Dim stringStream As New System.IO.StreamReader(bitInfoFilePath)
-        Dim regName As String
+        Dim fileLine As String
         Dim errorRows As String
         Dim parsedString() As String
         Dim strName(NUM_BITS - 1) As String
@@ -165,8 +165,8 @@ Public Class Tab3
 
             While Not stringStream.EndOfStream
 
-                regName = stringStream.ReadLine()
-                parsedString = regName.Split(",")
+                fileLine = stringStream.ReadLine()
+                parsedString = fileLine.Split(",")
 
 
                 ' The split on commas is plain, so a name or description containing a comma changes
@@ -206,7 +206,7 @@ Public Class Tab3
 
 
         Dim stringStream As New System.IO.StreamReader(bitDescFilePath)
-        Dim regName As String
+        Dim fileLine As String
         Dim errorRows As String
         Dim parsedString() As String
         Dim strDesc(NUM_BITS - 1) As String
@@ -223,8 +223,8 @@ Public Class Tab3
 
         While Not stringStream.EndOfStream
 
-            regName = stringStream.ReadLine()
-            parsedString = regName.Split(",")
+            fileLine = stringStream.ReadLine()
+            parsedString = fileLine.Split(",")
             If parsedString.Count = TOTAL_ELEMENTS Then
                 For bitCount = 0 To NUM_BITS - 1
                     ' At bitCount 0, ReDim Preserve allocates a fresh array, so every register
@@ -643,17 +643,15 @@ Public Class Tab3
     Private Sub btnLoad_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLoad.Click
         Dim filestream As System.IO.StreamReader
         Dim parsedString() As String
-        Dim regName As String
-        Dim regAddr As Integer
-        Dim regValue As Integer
+        Dim fileLine As String
+        Dim valueCol As Integer
+        Dim addrCol As Integer
         Dim result As DialogResult
         Dim openFileloc As New OpenFileDialog()
         Dim tempVar As Integer
 
-        ' regValue (0) indexes the address column and regAddr (1) the value column, so each name
-        ' is the reverse of the column it reads.
-        regAddr = 1
-        regValue = 0
+        valueCol = 1
+        addrCol = 0
         tempVar = 0
         openFileloc.Filter = "csv files (*.csv)|*.csv"
         openFileloc.FilterIndex = 1
@@ -665,22 +663,22 @@ Public Class Tab3
             filestream = New StreamReader(openFileloc.FileName)
             Try
                 ' Skips the header written by btnDump_Click.
-                regName = filestream.ReadLine
+                fileLine = filestream.ReadLine
 
                 While Not filestream.EndOfStream
-                    regName = filestream.ReadLine
-                    parsedString = regName.Split(",")
+                    fileLine = filestream.ReadLine
+                    parsedString = fileLine.Split(",")
                     ' Each line is matched by address against every register from the bit-name CSV,
                     ' and every match gets the value. Only WriteValue changes; nothing reaches the
                     ' device until WRITE ALL. A line with fewer than two fields, or with non-hex text,
                     ' stops the load with a message; the lines before it have been taken.
                     For Each kvp As KeyValuePair(Of String, String()) In bitName
-                        parsedString(regValue) = parsedString(regValue).Trim("'")
+                        parsedString(addrCol) = parsedString(addrCol).Trim("'")
                         tempVar = userInfo.UserInfoValues(kvp.Key).RegisterAddress
                         ' '3E,'1A2 matches address &H3E and sets WriteValue to 418.
-                        If tempVar = Int("&H" + parsedString(regValue)) Then
-                            parsedString(regAddr) = parsedString(regAddr).Trim("'")
-                            userInfo.UserInfoValues(kvp.Key).WriteValue = CInt(Int("&H" + parsedString(regAddr)))
+                        If tempVar = Int("&H" + parsedString(addrCol)) Then
+                            parsedString(valueCol) = parsedString(valueCol).Trim("'")
+                            userInfo.UserInfoValues(kvp.Key).WriteValue = CInt(Int("&H" + parsedString(valueCol)))
                         End If
                     Next
                 End While
@@ -715,14 +713,14 @@ Public Class Tab3
     Private Sub btnLoadMacro_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLoadMacro.Click
         Dim filestream As StreamReader
         Dim parsedString() As String
-        Dim regName As String
-        Dim writeName As String
+        Dim fileLine As String
+        Dim errorMsg As String
         Dim result As DialogResult
         Dim openFileloc As New OpenFileDialog
         Dim macroCmd As MacroValues
         Dim i As Integer
 
-        writeName = ""
+        errorMsg = ""
         i = 1
         macroCmd = Nothing
 
@@ -737,40 +735,40 @@ Public Class Tab3
             cmdList.Clear()
             btnExecute.Enabled = False
             filestream = New StreamReader(openFileloc.FileName)
-            regName = filestream.ReadLine.ToUpper
+            fileLine = filestream.ReadLine.ToUpper
 
             While Not filestream.EndOfStream
-                regName = filestream.ReadLine.ToUpper
-                If regName.Contains(",") Then
-                    parsedString = regName.Split(",")
+                fileLine = filestream.ReadLine.ToUpper
+                If fileLine.Contains(",") Then
+                    parsedString = fileLine.Split(",")
 
                     If parsedString.Count <> 3 And parsedString.Count <> 2 Then
                         ' i counts data rows from 1, without the header, unlike the CSV parsers,
                         ' which report file lines.
-                        writeName = String.Format("Row {0} has an invalid format", i)
-                        MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        errorMsg = String.Format("Row {0} has an invalid format", i)
+                        MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         filestream.Close()
                         Return
                     End If
 
                     If Not userInfo.UserInfoValues.ContainsKey(parsedString(1)) Then
-                        writeName = String.Format("Row {0} has an invalid register Name", i)
-                        MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        errorMsg = String.Format("Row {0} has an invalid register Name", i)
+                        MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         filestream.Close()
                         Return
                     End If
 
                     If parsedString.Count = 3 Then
                         If parsedString(0) <> "W" Then
-                            writeName = String.Format("Row {0} has an invalid format", i)
-                            MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            errorMsg = String.Format("Row {0} has an invalid format", i)
+                            MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             filestream.Close()
                             Return
                         End If
 
                         If Not IsNumeric("&H" + parsedString(2)) Then
-                            writeName = String.Format("Row {0} has an invalid register Value", i)
-                            MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            errorMsg = String.Format("Row {0} has an invalid register Value", i)
+                            MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             filestream.Close()
                             Return
                         End If
@@ -778,8 +776,8 @@ Public Class Tab3
                         ' Caps values at FFFF so the CUShort in ExecuteMacro cannot overflow;
                         ' "W,NAME,1F4" stores 500.
                         If CDbl("&H" + parsedString(2)) > 65535 Then
-                            writeName = String.Format("Row {0} has a register value that exceeds the maximum value of a register", i)
-                            MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            errorMsg = String.Format("Row {0} has a register value that exceeds the maximum value of a register", i)
+                            MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             filestream.Close()
                             Return
                         End If
@@ -792,8 +790,8 @@ Public Class Tab3
                     End If
                     If parsedString.Count = 2 Then
                         If parsedString(0) <> "R" Then
-                            writeName = String.Format("Row {0} has an invalid format", i)
-                            MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            errorMsg = String.Format("Row {0} has an invalid format", i)
+                            MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             filestream.Close()
                             Return
                         End If
@@ -803,27 +801,27 @@ Public Class Tab3
                         macroCmd.Value = 0
                         cmdList.Add(macroCmd)
                     End If
-                ElseIf regName.Contains("WAIT") Then
+                ElseIf fileLine.Contains("WAIT") Then
                     ' Split on a single space, so "WAIT 250" gives 250 ms, while a double space
                     ' gives three fields and is rejected.
-                    parsedString = regName.Split(" ")
+                    parsedString = fileLine.Split(" ")
 
                     If parsedString.Count <> 2 Then
-                        writeName = String.Format("Row {0} has an invalid format", i)
-                        MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        errorMsg = String.Format("Row {0} has an invalid format", i)
+                        MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         filestream.Close()
                         Return
                     End If
 
                     If parsedString(0) <> "WAIT" Then
-                        writeName = String.Format("Row {0} has an invalid command", i)
-                        MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        errorMsg = String.Format("Row {0} has an invalid command", i)
+                        MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         filestream.Close()
                         Return
                     Else
                         If Not IsNumeric(parsedString(1)) Then
-                            writeName = String.Format("Row {0} has an invalid Delay", i)
-                            MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            errorMsg = String.Format("Row {0} has an invalid Delay", i)
+                            MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             filestream.Close()
                             Return
                         End If
@@ -834,8 +832,8 @@ Public Class Tab3
                         cmdList.Add(macroCmd)
                     End If
                 Else
-                    writeName = String.Format("Row {0} has an invalid format", i)
-                    MessageBox.Show(writeName, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    errorMsg = String.Format("Row {0} has an invalid format", i)
+                    MessageBox.Show(errorMsg, "Macro File Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     filestream.Close()
                     Return
                 End If
