@@ -186,7 +186,7 @@ Public Class Form1
                 DevClass.SetMapSel(60, 2)
             Else
                 'I2C only
-                DevClass.SetMapSel(0, 1)
+                DevClass.SetMapSel(0, BD99954_GlobalDev.BDPage.Page1)
             End If
         End If
 
@@ -241,7 +241,7 @@ Public Class Form1
                 Application.DoEvents()
                  
                 'I2C only
-                DevClass.SetMapSel(0, 1)
+                DevClass.SetMapSel(0, BD99954_GlobalDev.BDPage.Page1)
 
                 'Start reading registers
                 cTab1.read_registersTimer.Start()
@@ -260,7 +260,7 @@ Public Class Form1
                 Application.DoEvents()
                 
                 'I2C only
-                DevClass.SetMapSel(0, 1)
+                DevClass.SetMapSel(0, BD99954_GlobalDev.BDPage.Page1)
                 
                 'Start reading registers
                 cTab2.read_registersTimer.Start()
@@ -275,7 +275,7 @@ Public Class Form1
                 Application.DoEvents()
 
                 'I2C only
-                DevClass.SetMapSel(0, 1)
+                DevClass.SetMapSel(0, BD99954_GlobalDev.BDPage.Page1)
 
                 cTab3.BatchRead()
                 Call cTab3.UpdateWrite()
@@ -401,7 +401,7 @@ Public Class Form1
                         DevClass.SetMapSel(60, 2)
                     Else
                         'I2C only
-                        DevClass.SetMapSel(0, 1)
+                        DevClass.SetMapSel(0, BD99954_GlobalDev.BDPage.Page1)
                     End If
 
                 End If

@@ -1614,7 +1614,7 @@ Public Class Tab1
         Catch ex As InvalidCastException
             txtboxSlaveAddr.Text = DevClass.SlaveAddress.ToString("X2")
         End Try
-        DevClass.SetMapSel(0, 1)
+        DevClass.SetMapSel(0, BD99954_GlobalDev.BDPage.Page1)
     End Sub
 
     Private Sub Tab1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
