@@ -32,7 +32,7 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
     ''' <summary>
     ''' Holds the last accepted decimal text, starting at "0".
     ''' </summary>
-    Dim saveText As String = CStr(0) ' Save text is used as a temporary variable used to update the register value if the data type format is incorrect.
+    Dim saveText As String = "0" ' Save text is used as a temporary variable used to update the register value if the data type format is incorrect.
     Dim readOnlyProp As Boolean             ' Determines if the register is read only or not.
     Dim regAddr As Byte                     ' Saves the given register address for easy access.
     Dim userInfo As UIFactory = UIFactory.Instance
@@ -176,14 +176,14 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
         ' Textbox Write (Decimal)
         txtboxWriteDec.SetBounds(10, 8, 38, 20)
         txtboxWriteDec.BackColor = System.Drawing.SystemColors.Window
-        txtboxWriteDec.Text = CStr(0)
+        txtboxWriteDec.Text = "0"
         txtboxWriteDec.TextAlign = HorizontalAlignment.Center
         txtboxWriteDec.MaxLength = 5
         lblWrite.Controls.Add(txtboxWriteDec)
         ' Textbox Write (Hexadecimal)
         txtboxWriteHex.SetBounds(txtboxWriteDec.Location.X + txtboxWriteDec.Width + 13, txtboxWriteDec.Location.Y, 38, 20)
         txtboxWriteHex.BackColor = System.Drawing.SystemColors.Window
-        txtboxWriteHex.Text = CStr(0)
+        txtboxWriteHex.Text = "0"
         txtboxWriteHex.TextAlign = HorizontalAlignment.Center
         txtboxWriteHex.MaxLength = 4
         lblWrite.Controls.Add(txtboxWriteHex)
@@ -208,7 +208,7 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
         ' Textbox Read (Decimal)
         txtboxReadDec.SetBounds(10, 8, 38, 20)
         txtboxReadDec.BackColor = System.Drawing.SystemColors.Control
-        txtboxReadDec.Text = CStr(0)
+        txtboxReadDec.Text = "0"
         txtboxReadDec.TextAlign = HorizontalAlignment.Center
         txtboxReadDec.MaxLength = 5
         txtboxReadDec.ReadOnly = True
@@ -216,7 +216,7 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
         ' Textbox Read (Hexadecimal) 
         txtboxReadHex.SetBounds(txtboxReadDec.Location.X + txtboxReadDec.Width + 13, txtboxReadDec.Location.Y, 38, 20)
         txtboxReadHex.BackColor = System.Drawing.SystemColors.Control
-        txtboxReadHex.Text = CStr(0)
+        txtboxReadHex.Text = "0"
         txtboxReadHex.TextAlign = HorizontalAlignment.Center
         txtboxReadHex.MaxLength = 4
         txtboxReadHex.ReadOnly = True
@@ -393,7 +393,7 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
         End If
         ' If there isn't anything inside the textbox...default to zero.
         If (txtboxWriteDec.Text = "") Then
-            txtboxWriteDec.Text = CStr(0)
+            txtboxWriteDec.Text = "0"
         End If
         ' If the value being input is not a whole number from 0 to 65535, the register's range, don't save it!
         If (UShort.TryParse(txtboxWriteDec.Text, Globalization.NumberStyles.None, Nothing, Nothing)) Then
@@ -414,7 +414,7 @@ Public Class RegisterBitRow : Inherits UserControl : Implements INotifyPropertyC
         End If
         ' If there isn't anything inside the textbox then set it to zero
         If (txtboxWriteHex.Text = "") Then
-            txtboxWriteHex.Text = CStr(0)
+            txtboxWriteHex.Text = "0"
         End If
         ' Sets the value according to the hex input.
         RegValue = CInt("&H" & txtboxWriteHex.Text)

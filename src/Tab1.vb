@@ -757,7 +757,7 @@ Public Class Tab1
         seriesArray(SERIES.IBAT_PC).Points.AddXY(2, 0)
 
         For pointcounter = 1 To 1000
-            If pointcounter > CInt(700) Then
+            If pointcounter > 700 Then
                 seriesArray(SERIES.VSYS_PC).Points.AddXY(2 + delta * pointcounter, 0)
             Else
                 seriesArray(SERIES.VSYS_PC).Points.AddXY(2 + delta * pointcounter, 0)
